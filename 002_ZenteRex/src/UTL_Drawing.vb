@@ -1,0 +1,40 @@
+Public Class UTL_Drawing
+
+    Public Enum enuSize
+        SZ_16
+        SZ_24
+        SZ_32
+    End Enum
+
+    Public Function ResizeImage(ByVal p_size As enuSize, ByRef p_ico As Icon) As Image
+        Dim img As Image = p_ico.ToBitmap
+
+        Select Case p_size
+            Case enuSize.SZ_16
+                Return img.GetThumbnailImage(16, 16, Nothing, Nothing)
+            Case enuSize.SZ_24
+                Return img.GetThumbnailImage(24, 24, Nothing, Nothing)
+            Case enuSize.SZ_32
+                Return img.GetThumbnailImage(32, 32, Nothing, Nothing)
+            Case Else
+                Return Nothing
+        End Select
+
+    End Function
+
+    Public Function ResizeImage(ByVal p_size As enuSize, ByRef p_img As Image) As Image
+
+        Select Case p_size
+            Case enuSize.SZ_16
+                Return p_img.GetThumbnailImage(16, 16, Nothing, Nothing)
+            Case enuSize.SZ_24
+                Return p_img.GetThumbnailImage(24, 24, Nothing, Nothing)
+            Case enuSize.SZ_32
+                Return p_img.GetThumbnailImage(32, 32, Nothing, Nothing)
+            Case Else
+                Return Nothing
+        End Select
+
+    End Function
+
+End Class
