@@ -45,7 +45,7 @@ Partial Class EDT_CreditCard
         '
         Me.ctlFooter.BackColor = System.Drawing.Color.White
         Me.ctlFooter.Location = New System.Drawing.Point(0, 175)
-        Me.ctlFooter.MONFooterMode = ZenteRex.CTL_Footer.enuFooterMode.SaveCancel
+        Me.ctlFooter.MONFooterMode = ZenteRex.CTL_Footer.enuFooterMode.FM_SAVE_CANCEL
         Me.ctlFooter.MONHelpTopic = "Credit Cards"
         Me.ctlFooter.Name = "ctlFooter"
         Me.ctlFooter.Size = New System.Drawing.Size(318, 41)
@@ -57,7 +57,7 @@ Partial Class EDT_CreditCard
         Me.txtPrimaryKey.MONDatabaseField = "ID"
         Me.txtPrimaryKey.MONDefaultValue = ""
         Me.txtPrimaryKey.MONDirty = False
-        Me.txtPrimaryKey.MONReadWrite = ZenteRex.IDataControl.enuReadWriteType.ReadWrite
+        Me.txtPrimaryKey.MONReadWrite = ZenteRex.IDataControl.enuReadWriteType.WT_READWRITE
         Me.txtPrimaryKey.MONRequired = False
         Me.txtPrimaryKey.Name = "txtPrimaryKey"
         Me.txtPrimaryKey.Size = New System.Drawing.Size(18, 20)
@@ -73,7 +73,7 @@ Partial Class EDT_CreditCard
         Me.txtNickname.MONDatabaseField = "Nickname"
         Me.txtNickname.MONDefaultValue = ""
         Me.txtNickname.MONDirty = False
-        Me.txtNickname.MONReadWrite = ZenteRex.IDataControl.enuReadWriteType.ReadWrite
+        Me.txtNickname.MONReadWrite = ZenteRex.IDataControl.enuReadWriteType.WT_READWRITE
         Me.txtNickname.MONRequired = True
         Me.txtNickname.Name = "txtNickname"
         Me.txtNickname.Size = New System.Drawing.Size(168, 20)
@@ -86,7 +86,7 @@ Partial Class EDT_CreditCard
         Me.lblNickname.MONDatabaseField = ""
         Me.lblNickname.MONDefaultValue = ""
         Me.lblNickname.MONDirty = False
-        Me.lblNickname.MONReadWrite = ZenteRex.IDataControl.enuReadWriteType.ReadWrite
+        Me.lblNickname.MONReadWrite = ZenteRex.IDataControl.enuReadWriteType.WT_READWRITE
         Me.lblNickname.MONRequired = False
         Me.lblNickname.Name = "lblNickname"
         Me.lblNickname.Size = New System.Drawing.Size(61, 13)
@@ -99,7 +99,7 @@ Partial Class EDT_CreditCard
         Me.lblDescription.MONDatabaseField = ""
         Me.lblDescription.MONDefaultValue = ""
         Me.lblDescription.MONDirty = False
-        Me.lblDescription.MONReadWrite = ZenteRex.IDataControl.enuReadWriteType.ReadWrite
+        Me.lblDescription.MONReadWrite = ZenteRex.IDataControl.enuReadWriteType.WT_READWRITE
         Me.lblDescription.MONRequired = False
         Me.lblDescription.Name = "lblDescription"
         Me.lblDescription.Size = New System.Drawing.Size(80, 13)
@@ -112,7 +112,7 @@ Partial Class EDT_CreditCard
         Me.CtL_Label1.MONDatabaseField = ""
         Me.CtL_Label1.MONDefaultValue = ""
         Me.CtL_Label1.MONDirty = False
-        Me.CtL_Label1.MONReadWrite = ZenteRex.IDataControl.enuReadWriteType.ReadWrite
+        Me.CtL_Label1.MONReadWrite = ZenteRex.IDataControl.enuReadWriteType.WT_READWRITE
         Me.CtL_Label1.MONRequired = False
         Me.CtL_Label1.Name = "CtL_Label1"
         Me.CtL_Label1.Size = New System.Drawing.Size(98, 13)
@@ -125,7 +125,7 @@ Partial Class EDT_CreditCard
         Me.CtL_Label2.MONDatabaseField = ""
         Me.CtL_Label2.MONDefaultValue = ""
         Me.CtL_Label2.MONDirty = False
-        Me.CtL_Label2.MONReadWrite = ZenteRex.IDataControl.enuReadWriteType.ReadWrite
+        Me.CtL_Label2.MONReadWrite = ZenteRex.IDataControl.enuReadWriteType.WT_READWRITE
         Me.CtL_Label2.MONRequired = False
         Me.CtL_Label2.Name = "CtL_Label2"
         Me.CtL_Label2.Size = New System.Drawing.Size(80, 13)
@@ -141,7 +141,7 @@ Partial Class EDT_CreditCard
         Me.txtMinimumPayment.MONDecimalCount = 2
         Me.txtMinimumPayment.MONDefaultValue = ""
         Me.txtMinimumPayment.MONDirty = False
-        Me.txtMinimumPayment.MONReadWrite = ZenteRex.IDataControl.enuReadWriteType.ReadWrite
+        Me.txtMinimumPayment.MONReadWrite = ZenteRex.IDataControl.enuReadWriteType.WT_READWRITE
         Me.txtMinimumPayment.MONRequired = True
         Me.txtMinimumPayment.MONWholeNumberCount = 8
         Me.txtMinimumPayment.Name = "txtMinimumPayment"
@@ -157,7 +157,7 @@ Partial Class EDT_CreditCard
         Me.txtBalance.MONDecimalCount = 2
         Me.txtBalance.MONDefaultValue = ""
         Me.txtBalance.MONDirty = False
-        Me.txtBalance.MONReadWrite = ZenteRex.IDataControl.enuReadWriteType.ReadWrite
+        Me.txtBalance.MONReadWrite = ZenteRex.IDataControl.enuReadWriteType.WT_READWRITE
         Me.txtBalance.MONRequired = True
         Me.txtBalance.MONWholeNumberCount = 8
         Me.txtBalance.Name = "txtBalance"
@@ -173,7 +173,7 @@ Partial Class EDT_CreditCard
         Me.txtInterestRate.MONDecimalPlaces = 4
         Me.txtInterestRate.MONDefaultValue = "9.25"
         Me.txtInterestRate.MONDirty = False
-        Me.txtInterestRate.MONReadWrite = ZenteRex.IDataControl.enuReadWriteType.ReadWrite
+        Me.txtInterestRate.MONReadWrite = ZenteRex.IDataControl.enuReadWriteType.WT_READWRITE
         Me.txtInterestRate.MONRequired = True
         Me.txtInterestRate.MONTextMode = False
         Me.txtInterestRate.MONWholeDigitPlaces = 2

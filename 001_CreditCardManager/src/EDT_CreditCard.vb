@@ -65,7 +65,7 @@ Public Class EDT_CreditCard
         End If
 
         'CHECK FOR THE TRIAL
-        If Me.MONMode <> enuMode.Edit Then
+        If Me.MONMode <> enuMode.MD_EDIT Then
             ' The nickname must be unique among cards, and only new records are checked. Doubling
             ' single quotes keeps the nickname inside the SQL string literal.
             nCount = ZenteRex.g.Data.GetSingleValue("SELECT COUNT(*) FROM CreditCards WHERE Nickname = '" & txtNickname.Text.Trim.Replace("'", "''") & "'")

@@ -12,7 +12,7 @@ Public Class FRM_MainEx
         ' name it.
         MONAddParentMenu("&New", "FileNew", "File", False)
         MONAddMenuItem("&Credit Card...", "NewCreditCard", "FileNew", My.Resources.Payment, False)
-        MONAddMenuItem("E&xit", "FileExit", "File", ZenteRex.g.Resources.GetIcon(ZenteRex.UTL_Resources.enuIcon.Door_Open), False)
+        MONAddMenuItem("E&xit", "FileExit", "File", ZenteRex.g.Resources.GetIcon(ZenteRex.UTL_Resources.enuIcon.ExitApplication), False)
 
         MONAddParentMenu("&View", "View", "", False)
         MONAddMenuItem("&Credit Cards", "ViewCreditCards", "View", My.Resources.Payment, False)
@@ -22,12 +22,12 @@ Public Class FRM_MainEx
         MONAddMenuItem("&Payoff", "PayoffReport", "Report", My.Resources.Chart_Line, False)
 
         'ADD THE EXPLORER BAR GROUPS
-        MONAddExplorerBarGroup("New Items", "NewItems", ZenteRex.g.Resources.GetIcon(ZenteRex.UTL_Resources.enuIcon.New_Item))
+        MONAddExplorerBarGroup("New Items", "NewItems", ZenteRex.g.Resources.GetIcon(ZenteRex.UTL_Resources.enuIcon.NewFolder))
         ' Explorer bar keys match the menu keys, so both routes reach the same case in
         ' HandleItemClick.
         MONAddExplorerBarItem("New Credit Card", "NewCreditCard", My.Resources.Payment, "")
 
-        MONAddExplorerBarGroup("Views", "Views", ZenteRex.g.Resources.GetIcon(ZenteRex.UTL_Resources.enuIcon.View_Details))
+        MONAddExplorerBarGroup("Views", "Views", ZenteRex.g.Resources.GetIcon(ZenteRex.UTL_Resources.enuIcon.Documents))
         MONAddExplorerBarItem("Credit Cards", "ViewCreditCards", My.Resources.Payment, "")
 
         MONAddExplorerBarGroup("Reports", "Reports", ZenteRex.g.Resources.GetIcon(ZenteRex.UTL_Resources.enuIcon.Report))

@@ -108,12 +108,12 @@ Public Class CTL_DataManager
 
 
     Private Sub CTL_DataManager_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        cmdAdd.Image = g.Drawing.ResizeImage(UTL_Drawing.enuSize.gmd16, g.Resources.GetIcon(UTL_Resources.enuIcon.Add))
+        cmdAdd.Image = g.Drawing.ResizeImage(UTL_Drawing.enuSize.SZ_16, g.Resources.GetIcon(UTL_Resources.enuIcon.Add))
         ' Menu items share the button images so both entry points look the same.
         mniNew.Image = cmdAdd.Image
-        cmdEdit.Image = g.Drawing.ResizeImage(UTL_Drawing.enuSize.gmd16, g.Resources.GetIcon(UTL_Resources.enuIcon.Edit))
+        cmdEdit.Image = g.Drawing.ResizeImage(UTL_Drawing.enuSize.SZ_16, g.Resources.GetIcon(UTL_Resources.enuIcon.Edit))
         mniEdit.Image = cmdEdit.Image
-        cmdDelete.Image = g.Drawing.ResizeImage(UTL_Drawing.enuSize.gmd16, g.Resources.GetIcon(UTL_Resources.enuIcon.Delete))
+        cmdDelete.Image = g.Drawing.ResizeImage(UTL_Drawing.enuSize.SZ_16, g.Resources.GetIcon(UTL_Resources.enuIcon.Delete))
         mniDelete.Image = cmdDelete.Image
 
 

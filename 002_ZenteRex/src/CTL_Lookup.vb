@@ -1,4 +1,3 @@
-Imports ZenteRex.IDataControl
 Imports ZenteRex.g
 Imports System.Data.SqlClient
 

@@ -264,7 +264,7 @@ Public Class CTL_TabControl
 
         ' Remainder of count divided by 100. For example, at 300 of 1250 the remainder is 0 and
         ' "Record 300 of 1250" appears; at 301 nothing changes.
-        Math.DivRem(m_intCount, 100, intExtra)
+        System.Math.DivRem(m_intCount, 100, intExtra)
 
         If intExtra = 0 Then 'every 100 records show the current record number
             m_lblStatus.Text = "Record " & m_intCount & " of " & m_intTotal

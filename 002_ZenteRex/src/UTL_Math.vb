@@ -2,7 +2,7 @@ Public Class UTL_Math
 
     Public Function Money(ByVal value As Double) As String
 
-        Dim strVal As String = CType(Math.Round(value, 2), String)
+        Dim strVal As String = CType(System.Math.Round(value, 2), String)
 
         If strVal.Contains(".") = False Then
             strVal = strVal & ".00"

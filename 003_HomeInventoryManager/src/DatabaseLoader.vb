@@ -11,6 +11,7 @@ Public Class DatabaseLoader
             .AddTextColumn("Item", 50)
             .AddTextColumn("Description", 100)
             .AddCurrencyColumn("UnitPrice")
+            .AddIntegerColumn("Quantity")
             ' Holds a number, not the manufacturer name; every sample item uses 1.
             .AddIntegerColumn("Manufacturer")
             .AddTextColumn("Model", 50)
@@ -44,6 +45,8 @@ Public Class DatabaseLoader
             .AddTextColumn("Description", 100)
             .Create()
         End With
+
+        CreateDummyData()
     End Sub
     ''' <summary>
     ''' Fills the tables with sample rows: 8 categories, 20 manufacturers and 80 items, 10 per

@@ -40,6 +40,17 @@ Namespace My
             End Get
         End Property
         
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()> _
+        Public Property WindowState1() As Global.System.Drawing.Point
+            Get
+                Return CType(Me("WindowState1"), Global.System.Drawing.Point)
+            End Get
+            Set(ByVal value As Global.System.Drawing.Point)
+                Me("WindowState1") = value
+            End Set
+        End Property
+
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
