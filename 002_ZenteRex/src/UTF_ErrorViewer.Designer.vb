@@ -24,6 +24,7 @@ Partial Class UTF_ErrorViewer
         Me.cmdNext = New ZenteRex.CTL_Button
         Me.cmdFocus = New ZenteRex.CTL_Button
         Me.cmdClose = New ZenteRex.CTL_Button
+        Me.lblError = New System.Windows.Forms.Label
         Me.SuspendLayout()
         '
         'cmdPrevious
@@ -70,11 +71,19 @@ Partial Class UTF_ErrorViewer
         Me.cmdClose.Text = "&Close"
         Me.cmdClose.UseVisualStyleBackColor = True
         '
+        'lblError
+        '
+        Me.lblError.Location = New System.Drawing.Point(12, 12)
+        Me.lblError.Name = "lblError"
+        Me.lblError.Size = New System.Drawing.Size(412, 200)
+        Me.lblError.TabIndex = 4
+        '
         'UTF_ErrorViewer
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(436, 266)
+        Me.Controls.Add(Me.lblError)
         Me.Controls.Add(Me.cmdClose)
         Me.Controls.Add(Me.cmdFocus)
         Me.Controls.Add(Me.cmdNext)
@@ -88,4 +97,5 @@ Partial Class UTF_ErrorViewer
     Friend WithEvents cmdNext As ZenteRex.CTL_Button
     Friend WithEvents cmdFocus As ZenteRex.CTL_Button
     Friend WithEvents cmdClose As ZenteRex.CTL_Button
+    Friend WithEvents lblError As System.Windows.Forms.Label
 End Class
