@@ -42,9 +42,11 @@ Public Module Ui
                        Catch ex As Exception
                            err = ex
                        Finally
-                           For Each f As Form In OpenForms()
+                           ' Closed dialogs are disposed too, or their finalizers fail at exit.
+                           For Each f As Form In OpenForms().Concat(m_handled).ToList
                                f.Dispose()
                            Next
+                           m_handled.Clear()
                        End Try
                        done.Set()
                    End Sub)
@@ -99,7 +101,9 @@ Public Module Ui
                 Dim text As Reflection.FieldInfo = f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 Seen.Add(f.Text & ": " & If(text Is Nothing, "", CStr(text.GetValue(f))))
                 If m_answers.Count > 0 Then
-                    m_answers.Dequeue()(f)
+                    ' Run after this tick: Mono's timer does not tick while a tick runs, so a
+                    ' dialog opened by the answer would never be answered.
+                    f.BeginInvoke(m_answers.Dequeue(), f)
                 Else
                     f.DialogResult = DialogResult.Cancel
                     f.Close()

@@ -180,7 +180,10 @@ Public Class CTL_ReadOnlyGrid
         If Me.SelectedRows.Count = 0 Then
             MsgBox("You must select a valid row", MsgBoxStyle.OkOnly, "No Row Selected")
         Else
-            Me.Rows.Remove(Me.SelectedRows(0))
+            ' The row leaves the bound table itself, so the moves that copy the table no longer
+            ' see it.
+            Dim drv As DataRowView = CType(Me.SelectedRows(0).DataBoundItem, DataRowView)
+            drv.Row.Table.Rows.Remove(drv.Row)
         End If
     End Sub
 End Class
