@@ -14,12 +14,12 @@ Public Class UTL_Math
         Dim intNumDigits As Integer = 0
         Dim ch As Char
         For Each ch In strVal
-            If ch = "." Then
-                NumbersAfterDec = True
-            End If
-
             If NumbersAfterDec Then
                 intNumDigits = intNumDigits + 1
+            End If
+
+            If ch = "." Then
+                NumbersAfterDec = True
             End If
 
         Next
