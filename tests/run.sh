@@ -6,5 +6,5 @@ cd "$(dirname "$0")/.."
 for p in stubs/LicenseServer/LicenseServer.vbproj examples/ZenteRexExample/ZenteRexExample.vbproj tests/Tests.vbproj; do
     [ -f "$p" ] && dotnet build "$p" -c Release -nologo -v q
 done
-runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+runner=$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 MONO_IOMAP=all xvfb-run -a mono "$runner" tests/bin/Release/net48/Tests.dll -parallel none -noappdomain -xml tests/bin/results.xml
