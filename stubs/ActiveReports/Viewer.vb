@@ -10,6 +10,7 @@ Namespace DataDynamics.ActiveReports.Viewer
 
         Private WithEvents m_doc As Global.DataDynamics.ActiveReports.Document.Document
         Private ReadOnly m_font As New Font(FontFamily.GenericMonospace, 9)
+        Private m_width As Integer
 
         Public Sub New()
             AutoScroll = True
@@ -49,20 +50,20 @@ Namespace DataDynamics.ActiveReports.Viewer
             For Each l_page In m_doc.Pages
                 l_int += l_page.Lines.Count * m_font.Height + 10
             Next
-            AutoScrollMinSize = New Size(PageWidth() + 20, l_int)
+            m_width = PageWidth()
+            AutoScrollMinSize = New Size(m_width + 20, l_int)
             Invalidate()
         End Sub
 
         Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
             MyBase.OnPaint(e)
             If m_doc Is Nothing Then Return
-            Dim l_width As Integer = PageWidth()
             Dim x As Integer = AutoScrollPosition.X + 10
             Dim y As Integer = AutoScrollPosition.Y + 10
             For Each l_page In m_doc.Pages
                 For Each l_line In l_page.Lines
                     Using l_brush As New SolidBrush(l_line.BackColor)
-                        e.Graphics.FillRectangle(l_brush, x, y, l_width, m_font.Height)
+                        e.Graphics.FillRectangle(l_brush, x, y, m_width, m_font.Height)
                     End Using
                     e.Graphics.DrawString(l_line.Text, m_font, Brushes.Black, x, y)
                     y += m_font.Height
