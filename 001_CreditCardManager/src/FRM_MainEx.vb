@@ -55,6 +55,7 @@ Public Class FRM_MainEx
             Case "NewCreditCard"
                 bForm = New EDT_CreditCard
                 bForm.ShowDialog()
+                bForm.Dispose()
             Case "ViewCreditCards"
                 ' EDT_CreditCard is passed as the form type for the CreditCards rows listed in
                 ' this view.
@@ -66,6 +67,7 @@ Public Class FRM_MainEx
             Case "PayoffReport"
                 bReport = New FRP_PayoffSchedule(tbcMain)
                 bReport.ShowDialog()
+                bReport.Dispose()
             Case Else
                 MONHandleItemClick(p_strKey)
         End Select

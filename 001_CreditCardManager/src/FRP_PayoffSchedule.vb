@@ -53,8 +53,9 @@ Public Class FRP_PayoffSchedule
         ' CALLS:
         '   various controls
         '-----------------------------------------------------------------------
-        If txtExtraPayment.Text.Trim.Length = 0 Then
-            ' An empty text would fail the conversion to Double when the schedule is calculated.
+        If Not IsNumeric(txtExtraPayment.Text) Then
+            ' Text that is empty or not a number would fail the conversion to Double when the
+            ' schedule is calculated.
             MsgBox("You must enter an extra payment amount, even if it is 0", MsgBoxStyle.OkOnly)
             Exit Sub
         End If

@@ -72,8 +72,8 @@ Public Class BSC_Edit
         ' visited.
         If Not TypeOf (ctl) Is CTL_Lookup And Not TypeOf (ctl) Is CTL_Date Then
             If ctl.Controls.Count > 0 Then
-                For Each ctl In ctl.Controls
-                    ValidateControl(ctl)
+                For Each ctlChild As System.Windows.Forms.Control In ctl.Controls
+                    ValidateControl(ctlChild)
                 Next
             End If
         End If
@@ -146,8 +146,8 @@ Public Class BSC_Edit
         ' descending into lookups or dates.
         If Not TypeOf (ctl) Is CTL_Lookup And Not TypeOf (ctl) Is CTL_Date Then
             If ctl.Controls.Count > 0 Then
-                For Each ctl In ctl.Controls
-                    IterateControlsEdit(ctl, dr)
+                For Each ctlChild As System.Windows.Forms.Control In ctl.Controls
+                    IterateControlsEdit(ctlChild, dr)
                 Next
             End If
         End If
@@ -165,8 +165,8 @@ Public Class BSC_Edit
 
         If Not TypeOf (ctl) Is CTL_Lookup And Not TypeOf (ctl) Is CTL_Date Then
             If ctl.Controls.Count > 0 Then
-                For Each ctl In ctl.Controls
-                    IterateControlsUpdate(ctl, p_ctlInsert)
+                For Each ctlChild As System.Windows.Forms.Control In ctl.Controls
+                    IterateControlsUpdate(ctlChild, p_ctlInsert)
                 Next
             End If
         End If
@@ -183,8 +183,8 @@ Public Class BSC_Edit
 
         If Not TypeOf (ctl) Is CTL_Lookup And Not TypeOf (ctl) Is CTL_Date Then
             If ctl.Controls.Count > 0 Then
-                For Each ctl In ctl.Controls
-                    IterateControlsInsert(ctl, p_ctlInsert)
+                For Each ctlChild As System.Windows.Forms.Control In ctl.Controls
+                    IterateControlsInsert(ctlChild, p_ctlInsert)
                 Next
             End If
         End If
@@ -232,7 +232,7 @@ Public Class BSC_Edit
         StartPosition = FormStartPosition.CenterScreen ' starts form in center of screen
         ' MONTable and MONPrimaryKey must be set before the form loads, because the query is built
         ' from them here.
-        If MONMode = enuMode.MD_EDIT Then
+        If MONMode <> enuMode.MD_NEW Then
             'gets the information to be editted ....
             Dim dsData As DataSet = g.Data.GetData("SELECT * FROM " & MONTable & " WHERE ID = " & MONPrimaryKey)
             ' A missing dataset, no table or no row all count as not found and close the form.

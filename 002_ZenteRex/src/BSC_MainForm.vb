@@ -192,11 +192,13 @@ Public Class BSC_MainForm
 
         If Not IsNothing(p_ico) Then
             ' Every icon is scaled to 32x32 whatever its source size, and each call creates a
-            ' separate bitmap.
-            newExbItem.Settings.AppearancesLarge.HeaderAppearance.Image = p_ico.ToBitmap.GetThumbnailImage(32, 32, Nothing, Empty)
+            ' separate bitmap from the one full-size bitmap, which is then released.
+            Dim bmpIcon As Bitmap = p_ico.ToBitmap
+            newExbItem.Settings.AppearancesLarge.HeaderAppearance.Image = bmpIcon.GetThumbnailImage(32, 32, Nothing, Empty)
 
-            newExbItem.Settings.AppearancesLarge.Appearance.Image = p_ico.ToBitmap.GetThumbnailImage(32, 32, Nothing, Empty)
-            newExbItem.Settings.AppearancesSmall.Appearance.Image = p_ico.ToBitmap.GetThumbnailImage(32, 32, Nothing, Empty)
+            newExbItem.Settings.AppearancesLarge.Appearance.Image = bmpIcon.GetThumbnailImage(32, 32, Nothing, Empty)
+            newExbItem.Settings.AppearancesSmall.Appearance.Image = bmpIcon.GetThumbnailImage(32, 32, Nothing, Empty)
+            bmpIcon.Dispose()
         End If
         newExbItem.Settings.Style = CType(4, Infragistics.Win.UltraWinExplorerBar.GroupStyle)
         exbMain.Groups.Add(newExbItem)
@@ -231,8 +233,10 @@ Public Class BSC_MainForm
         newExbItem.Key = p_strKey
         Dim Image As New System.IntPtr
         If Not IsNothing(p_ico) Then
-            newExbItem.Settings.AppearancesLarge.Appearance.Image = p_ico.ToBitmap.GetThumbnailImage(32, 32, Nothing, Image)
-            newExbItem.Settings.AppearancesSmall.Appearance.Image = p_ico.ToBitmap.GetThumbnailImage(32, 32, Nothing, Image)
+            Dim bmpIcon As Bitmap = p_ico.ToBitmap
+            newExbItem.Settings.AppearancesLarge.Appearance.Image = bmpIcon.GetThumbnailImage(32, 32, Nothing, Image)
+            newExbItem.Settings.AppearancesSmall.Appearance.Image = bmpIcon.GetThumbnailImage(32, 32, Nothing, Image)
+            bmpIcon.Dispose()
         End If
         exgParent.Items.Add(newExbItem)
 

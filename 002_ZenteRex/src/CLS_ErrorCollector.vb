@@ -61,5 +61,6 @@ Public Class CLS_ErrorCollector
                 l_Ctl.Focus()
             End If
         End If
+        l_frmErrors.Dispose()
     End Sub
 End Class

@@ -66,11 +66,11 @@ Public Class CLS_GridViewSettings
         Next
 
         ' A Nothing or empty filter leaves the table untouched. Otherwise DataSource must be a
-        ' DataTable, or the conversion fails.
+        ' DataTable, or the conversion fails; its view shows only the rows the filter keeps.
         If Not IsNothing(m_strFilter) AndAlso m_strFilter.Length > 0 Then
             Dim dt As DataTable = p_grd.DataSource
 
-            dt.DisplayExpression = m_strFilter
+            dt.DefaultView.RowFilter = m_strFilter
         End If
     End Sub
 End Class

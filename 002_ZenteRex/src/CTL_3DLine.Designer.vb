@@ -7,6 +7,10 @@ Partial Class CTL_3DLine
         If disposing AndAlso components IsNot Nothing Then
             components.Dispose()
         End If
+        If disposing Then
+            DarkPen.Dispose()
+            LightPen.Dispose()
+        End If
         MyBase.Dispose(disposing)
     End Sub
 

@@ -47,10 +47,9 @@ Public Class CTL_CheckBox
 
             If Value = True Then
                 If Not IsNothing(Parent) Then
-                    ' The parent must be a BSC_Edit; any other parent makes this conversion fail
-                    ' at run time. Only True is passed up, so clearing the flag leaves the parent
-                    ' dirty.
-                    Dim L_Edit As BSC_Edit = Parent
+                    ' The edit form is found through any panels or group boxes between. Only True
+                    ' is passed up, so clearing the flag leaves the form dirty.
+                    Dim L_Edit As BSC_Edit = g.Form.GetBaseEditForm(Me)
 
                     L_Edit.MONDirty = True
                 End If
@@ -75,9 +74,8 @@ Public Class CTL_CheckBox
 
     Public Sub MONFillValue(ByRef dr As System.Data.DataRow) Implements ZenteRex.IDataControl.MONFillValue
         If MONReadWrite = IDataControl.enuReadWriteType.WT_READONLY Or MONReadWrite = IDataControl.enuReadWriteType.WT_READWRITE Then
-            ' Loads only in read-only or read-write mode. CBool fails on DBNull, so the column
-            ' must hold a value.
-            Checked = CBool(dr(MONDatabaseField))
+            ' Loads only in read-only or read-write mode. A DBNull value leaves the box unchecked.
+            Checked = Not IsDBNull(dr(MONDatabaseField)) AndAlso CBool(dr(MONDatabaseField))
         End If
     End Sub
 
@@ -97,10 +95,12 @@ Public Class CTL_CheckBox
 
     Public Function MONValidate(ByRef p_ErrorCollector As ZenteRex.CLS_ErrorCollector) As Boolean Implements ZenteRex.IDataControl.MONValidate
         If MONRequired = True Then
-            ' Tests Text, the caption. Errors are reported only through p_ErrorCollector.
+            ' Tests Text, the caption. Errors go to p_ErrorCollector, and False tells of one.
             If Text.Trim = "" Then
                 p_ErrorCollector.MonAddRequiredValidationError(Me)
+                Return False
             End If
         End If
+        Return True
     End Function
 End Class

@@ -48,7 +48,7 @@ Public Class CTL_ComboBox
 
             If Value = True Then
                 If Not IsNothing(Parent) Then
-                    Dim L_Edit As BSC_Edit = Parent
+                    Dim L_Edit As BSC_Edit = g.Form.GetBaseEditForm(Me)
 
                     L_Edit.MONDirty = True
                 End If
@@ -74,7 +74,7 @@ Public Class CTL_ComboBox
     Public Sub MONFillValue(ByRef dr As System.Data.DataRow) Implements ZenteRex.IDataControl.MONFillValue
         If MONReadWrite = IDataControl.enuReadWriteType.WT_READONLY Or MONReadWrite = IDataControl.enuReadWriteType.WT_READWRITE Then
             ' The column value is converted to String, so a DBNull value fails the conversion.
-            Text = dr(MONDatabaseField)
+            Text = dr(MONDatabaseField).ToString
         End If
     End Sub
 
@@ -96,7 +96,9 @@ Public Class CTL_ComboBox
         If MONRequired = True Then
             If Text.Trim = "" Then
                 p_ErrorCollector.MonAddRequiredValidationError(Me)
+                Return False
             End If
         End If
+        Return True
     End Function
 End Class

@@ -51,7 +51,7 @@ Public Class CTL_CurrencyEdit
 
             If Value = True Then
                 If Not IsNothing(Parent) Then
-                    Dim L_Edit As BSC_Edit = Parent
+                    Dim L_Edit As BSC_Edit = g.Form.GetBaseEditForm(Me)
 
                     L_Edit.MONDirty = True
                 End If
@@ -89,8 +89,8 @@ Public Class CTL_CurrencyEdit
 
     Public Sub MONFillValue(ByRef dr As System.Data.DataRow) Implements ZenteRex.IDataControl.MONFillValue
         If MONReadWrite = IDataControl.enuReadWriteType.WT_READONLY Or MONReadWrite = IDataControl.enuReadWriteType.WT_READWRITE Then
-            ' A DBNull value fails the conversion to String.
-            Text = dr(MONDatabaseField)
+            ' A DBNull value shows as empty text.
+            Text = dr(MONDatabaseField).ToString
         End If
     End Sub
 
@@ -111,8 +111,10 @@ Public Class CTL_CurrencyEdit
         If MONRequired = True Then
             If Text.Trim = "" Then
                 p_ErrorCollector.MonAddRequiredValidationError(Me)
+                Return False
             End If
         End If
+        Return True
     End Function
 #End Region
 
@@ -172,9 +174,9 @@ Public Class CTL_CurrencyEdit
             intWholeNumbers = 0
             bolPastPeriod = False
 
-            ' Counts digits on each side of the period over the whole text, including any
-            ' selection the key would replace. A second period is rejected.
-            For Each c As Char In Text
+            ' Counts digits on each side of the period over the text, leaving out any selection
+            ' the key would replace. A second period is rejected.
+            For Each c As Char In Text.Remove(SelectionStart, SelectionLength)
                 If e.KeyChar = "." And c = "." Then
                     e.Handled = True
                 End If

@@ -145,10 +145,14 @@ Public Class CTL_DataManager
     End Sub
 
     ''' <summary>
-    ''' Requires MONSetFormType with a type that creates a BSC_Edit, and a selected row. The grid
-    ''' reloads only when the dialog returns OK.
+    ''' Requires MONSetFormType with a type that creates a BSC_Edit. With no selected row the user
+    ''' is told so. The grid reloads only when the dialog returns OK.
     ''' </summary>
     Public Sub MONInvokeEdit()
+        If dtgMain.SelectedRows.Count = 0 Then
+            MsgBox("You must select a valid row first", MsgBoxStyle.OkOnly, "Invalid Row")
+            Return
+        End If
         ' load in the form
         Dim frmToLoad As BSC_Edit = Activator.CreateInstance(m_typForm)
         frmToLoad.MONMode = BSC_Edit.enuMode.MD_EDIT
@@ -156,6 +160,7 @@ Public Class CTL_DataManager
         If frmToLoad.ShowDialog() = Windows.Forms.DialogResult.OK Then
             MONShowData()
         End If
+        frmToLoad.Dispose()
     End Sub
 
 
@@ -170,6 +175,7 @@ Public Class CTL_DataManager
         If frmToLoad.ShowDialog() = Windows.Forms.DialogResult.OK Then
             MONShowData()
         End If
+        frmToLoad.Dispose()
 
         'select the last row so user knows its been done.
         Dim dtgrLast As DataGridViewRow = Nothing
@@ -262,12 +268,12 @@ Public Class CTL_DataManager
     End Sub
 
     Private Sub mniCustom1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mniCustom1.Click
-        ' Custom events pass the column 0 key of the selected row, so a row must be selected.
-        RaiseEvent MONCustom1Clicked(dtgMain.SelectedRows(0).Cells(0).Value)
+        ' Custom events pass the column 0 key of the selected row; with none selected, nothing is raised.
+        If dtgMain.SelectedRows.Count > 0 Then RaiseEvent MONCustom1Clicked(dtgMain.SelectedRows(0).Cells(0).Value)
     End Sub
 
     Private Sub cmdCustom1_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdCustom1.Click
-        RaiseEvent MONCustom1Clicked(dtgMain.SelectedRows(0).Cells(0).Value)
+        If dtgMain.SelectedRows.Count > 0 Then RaiseEvent MONCustom1Clicked(dtgMain.SelectedRows(0).Cells(0).Value)
     End Sub
 
     Public Event MONCustom2Clicked(ByVal p_intPrimaryKey As Integer)
@@ -284,11 +290,11 @@ Public Class CTL_DataManager
     End Sub
 
     Private Sub mniCustom2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mniCustom2.Click
-        RaiseEvent MONCustom2Clicked(dtgMain.SelectedRows(0).Cells(0).Value)
+        If dtgMain.SelectedRows.Count > 0 Then RaiseEvent MONCustom2Clicked(dtgMain.SelectedRows(0).Cells(0).Value)
     End Sub
 
     Private Sub cmdCustom2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCustom2.Click
-        RaiseEvent MONCustom2Clicked(dtgMain.SelectedRows(0).Cells(0).Value)
+        If dtgMain.SelectedRows.Count > 0 Then RaiseEvent MONCustom2Clicked(dtgMain.SelectedRows(0).Cells(0).Value)
     End Sub
 
     Public Event MONCustom3Clicked(ByVal p_intPrimaryKey As Integer)
@@ -305,11 +311,11 @@ Public Class CTL_DataManager
     End Sub
 
     Private Sub mniCustom3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mniCustom3.Click
-        RaiseEvent MONCustom3Clicked(dtgMain.SelectedRows(0).Cells(0).Value)
+        If dtgMain.SelectedRows.Count > 0 Then RaiseEvent MONCustom3Clicked(dtgMain.SelectedRows(0).Cells(0).Value)
     End Sub
 
     Private Sub cmdCustom3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCustom3.Click
-        RaiseEvent MONCustom3Clicked(dtgMain.SelectedRows(0).Cells(0).Value)
+        If dtgMain.SelectedRows.Count > 0 Then RaiseEvent MONCustom3Clicked(dtgMain.SelectedRows(0).Cells(0).Value)
     End Sub
 
     Public Event MONCustom4Clicked(ByVal p_intPrimaryKey As Integer)
@@ -326,11 +332,11 @@ Public Class CTL_DataManager
     End Sub
 
     Private Sub mniCustom4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mniCustom4.Click
-        RaiseEvent MONCustom4Clicked(dtgMain.SelectedRows(0).Cells(0).Value)
+        If dtgMain.SelectedRows.Count > 0 Then RaiseEvent MONCustom4Clicked(dtgMain.SelectedRows(0).Cells(0).Value)
     End Sub
 
     Private Sub cmdCustom4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCustom4.Click
-        RaiseEvent MONCustom4Clicked(dtgMain.SelectedRows(0).Cells(0).Value)
+        If dtgMain.SelectedRows.Count > 0 Then RaiseEvent MONCustom4Clicked(dtgMain.SelectedRows(0).Cells(0).Value)
     End Sub
 
     Private m_Report As Type

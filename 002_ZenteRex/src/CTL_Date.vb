@@ -170,13 +170,16 @@ Public Class CTL_Date
         If txtDate.Text.Trim.Length > 0 Then
             If Not IsDate(txtDate.Text) Then
                 p_ErrorCollector.MONAddValidationError("The date '" & txtDate.Text & "' is invalid", Me)
+                Return False
             End If
         End If
         If MONRequired = True Then
             If Text.Trim() = "" Then
                 p_ErrorCollector.MonAddRequiredValidationError(Me)
+                Return False
             End If
         End If
+        Return True
     End Function
 
 

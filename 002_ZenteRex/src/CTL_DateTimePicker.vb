@@ -56,9 +56,9 @@ Public Class CTL_DateTimePicker
 
             If value = True Then
                 If Not IsNothing(Me.Parent) Then
-                    ' Only the direct parent is checked, and it must be a BSC_Edit for this cast
-                    ' to succeed. Only True is passed on to the form.
-                    Dim objEditForm As BSC_Edit = Me.Parent
+                    ' The edit form is found through any panels or group boxes between. Only True
+                    ' is passed on to the form.
+                    Dim objEditForm As BSC_Edit = g.Form.GetBaseEditForm(Me)
                     objEditForm.MONDirty = True
                 End If
             End If
@@ -79,8 +79,8 @@ Public Class CTL_DateTimePicker
 
     Public Sub MONFillValue(ByRef dr As System.Data.DataRow) Implements IDataControl.MONFillValue
         If MONReadWrite = IDataControl.enuReadWriteType.WT_READONLY Or MONReadWrite = IDataControl.enuReadWriteType.WT_READWRITE Then
-            ' The field must not be NULL, because CStr throws on DBNull.
-            Me.Text = CStr(dr(MONDatabaseField))
+            ' A NULL field leaves the picker at the date it already shows.
+            If Not IsDBNull(dr(MONDatabaseField)) Then Me.Text = CStr(dr(MONDatabaseField))
         End If
 
     End Sub
@@ -103,7 +103,9 @@ Public Class CTL_DateTimePicker
         If MONRequired = True Then
             If Text.Trim() = "" Then
                 p_ErrorCollector.MonAddRequiredValidationError(Me)
+                Return False
             End If
         End If
+        Return True
     End Function
 End Class

@@ -58,11 +58,11 @@ Public Class CTL_Label
         Set(ByVal value As Boolean)
             m_bolDirty = value
             ' Only setting the flag to True reaches the parent, so clearing it here never clears
-            ' the form. The parent is assigned to a BSC_Edit, so it must be one.
+            ' the form, which is found through any panels or group boxes between.
             If value = True Then
                 If Not IsNothing(Me.Parent) Then
                     Dim l_bse As BSC_Edit
-                    l_bse = Me.Parent
+                    l_bse = g.Form.GetBaseEditForm(Me)
                     l_bse.MONDirty = True
 
                 End If
@@ -91,7 +91,7 @@ Public Class CTL_Label
         If Me.MONReadWrite = IDataControl.enuReadWriteType.WT_READONLY Or Me.MONReadWrite = IDataControl.enuReadWriteType.WT_READWRITE Then
             ' The row must contain a column named by MONDatabaseField. WT_WRITEONLY fields are
             ' never filled.
-            Me.Text = dr(Me.MONDatabaseField)
+            Me.Text = dr(Me.MONDatabaseField).ToString
         End If
     End Sub
 
@@ -121,10 +121,11 @@ Public Class CTL_Label
         If Me.MONRequired = True Then
             If Me.Text.Trim = "" Then
                 p_ErrorCollector.MonAddRequiredValidationError(Me)
+                Return False
             End If
 
         End If
-
+        Return True
     End Function
 #End Region
 

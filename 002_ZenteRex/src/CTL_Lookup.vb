@@ -86,7 +86,7 @@ Public Class CTL_Lookup
             If value = True Then
                 If Not IsNothing(Me.Parent) Then
                     Dim l_bse As BSC_Edit
-                    l_bse = Me.Parent
+                    l_bse = g.Form.GetBaseEditForm(Me)
                     l_bse.MONDirty = True
 
                 End If
@@ -117,8 +117,11 @@ Public Class CTL_Lookup
             ' The key is read from the bound column, and the text comes from matching it against
             ' the lookup table's ID column. That table needs an ID column, and MONDisplayField
             ' must name one of its columns.
-            Me.MONPrimaryKey = dr(Me.MONDatabaseField)
-            Me.txtMain.Text = g.Data.GetSingleValue("SELECT " & Me.MONDisplayField & " FROM " & Me.MONLookupTable & " WHERE ID = " & Me.MONPrimaryKey)
+            ' A null key, never set, leaves the picker empty.
+            If Not IsDBNull(dr(Me.MONDatabaseField)) Then
+                Me.MONPrimaryKey = dr(Me.MONDatabaseField)
+                Me.txtMain.Text = g.Data.GetSingleValue("SELECT " & Me.MONDisplayField & " FROM " & Me.MONLookupTable & " WHERE ID = " & Me.MONPrimaryKey)
+            End If
 
 
         End If
@@ -164,6 +167,7 @@ Public Class CTL_Lookup
                 Me.MONPrimaryKey = l_frm.MONPrimaryKey
                 txtMain.Text = l_frm.MONText
             End If
+            l_frm.Dispose()
         End If
     End Sub
 
@@ -211,10 +215,11 @@ Public Class CTL_Lookup
             ' Required is judged by the displayed text, not by the key.
             If Me.txtMain.Text.Trim = "" Then
                 p_ErrorCollector.MonAddRequiredValidationError(Me)
+                Return False
             End If
 
         End If
-
+        Return True
     End Function
 #End Region
 

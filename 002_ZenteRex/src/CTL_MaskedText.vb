@@ -49,12 +49,12 @@ Public Class CTL_MaskedText
         End Get
         Set(ByVal value As Boolean)
             m_bolDirty = value
-            ' Only True reaches the parent, which must be a BSC_Edit because of the assignment.
+            ' Only True reaches the edit form, found through any panels or group boxes between.
             ' Clearing the flag never clears the form.
             If value = True Then
                 If Not IsNothing(Me.Parent) Then
                     Dim l_bse As BSC_Edit
-                    l_bse = Me.Parent
+                    l_bse = g.Form.GetBaseEditForm(Me)
                     l_bse.MONDirty = True
 
                 End If
@@ -125,10 +125,11 @@ Public Class CTL_MaskedText
         If Me.MONRequired = True Then
             If Me.Text.Trim = "" Then
                 p_ErrorCollector.MonAddRequiredValidationError(Me)
+                Return False
             End If
 
         End If
-
+        Return True
     End Function
 #End Region
 

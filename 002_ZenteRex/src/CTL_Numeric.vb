@@ -111,7 +111,8 @@ Public Class CTL_Numeric
             intCentDigits = 0
             intWholeDigits = 0
             Dim bolPastPeriod As Boolean = False
-            For Each ch As Char In Me.Text
+            ' Selected text is left out, since the key replaces it.
+            For Each ch As Char In Me.Text.Remove(Me.SelectionStart, Me.SelectionLength)
                 If e.KeyChar = "." And ch = "." Then
                     'block another period if we already have one in the string
                     e.Handled = True
@@ -173,9 +174,9 @@ Public Class CTL_Numeric
         End Get
         Set(ByVal Value As Boolean)
             m_bolDirty = Value
-            ' Assumes the direct parent is a BSC_Edit. Any other parent type makes the cast throw.
+            ' The edit form is found through any panels or group boxes between.
             If Value AndAlso Not IsNothing(Me.Parent) Then
-                Dim frmEdit As BSC_Edit = CType(Me.Parent, BSC_Edit)
+                Dim frmEdit As BSC_Edit = g.Form.GetBaseEditForm(Me)
                 frmEdit.MONDirty = True
             End If
         End Set
@@ -215,7 +216,7 @@ Public Class CTL_Numeric
 
         If MONReadWrite = IDataControl.enuReadWriteType.WT_READONLY Or _
         MONReadWrite = IDataControl.enuReadWriteType.WT_READWRITE Then
-            Me.Text = CStr(dr.Item(MONDatabaseField))
+            Me.Text = dr.Item(MONDatabaseField).ToString
         End If
 
     End Sub
@@ -238,9 +239,11 @@ Public Class CTL_Numeric
         If MONRequired Then
             If Me.Text.Trim = "" Then
                 p_ErrorCollector.MonAddRequiredValidationError(Me)
+                Return False
             End If
 
         End If
+        Return True
     End Function
 
 End Class

@@ -88,7 +88,7 @@ Public Class CTL_Option
         ' Loading a record replaces the caption with the column value.
         If MONReadWrite = IDataControl.enuReadWriteType.WT_READONLY Or _
         MONReadWrite = IDataControl.enuReadWriteType.WT_READWRITE Then
-            Me.Text = CStr(dr.Item(MONDatabaseField))
+            Me.Text = dr.Item(MONDatabaseField).ToString
         End If
 
     End Sub
@@ -113,8 +113,10 @@ Public Class CTL_Option
         If MONRequired Then
             If Me.Text.Trim = "" Then
                 p_ErrorCollector.MonAddRequiredValidationError(Me)
+                Return False
             End If
 
         End If
+        Return True
     End Function
 End Class

@@ -54,7 +54,7 @@ Public Class CTL_PrimaryKey
         Set(ByVal Value As Boolean)
             m_bolDirty = Value
             If Value AndAlso Not IsNothing(Me.Parent) Then
-                Dim frmEdit As BSC_Edit = CType(Me.Parent, BSC_Edit)
+                Dim frmEdit As BSC_Edit = g.Form.GetBaseEditForm(Me)
                 frmEdit.MONDirty = True
             End If
         End Set
@@ -109,8 +109,10 @@ Public Class CTL_PrimaryKey
         If MONRequired Then
             If Me.Text.Trim = "" Then
                 p_ErrorCollector.MonAddRequiredValidationError(Me)
+                Return False
             End If
 
         End If
+        Return True
     End Function
 End Class

@@ -87,27 +87,28 @@ Public Class CTL_ReadOnlyGrid
                 Dim intIndex As Integer
                 Dim dsHolder As DataSet
                 Dim drCurrent As DataRow, drBelow As DataRow
-                ' DataSource must be a DataTable. The move builds a new table with the two rows
-                ' swapped and binds the grid to it. Rows A,B,C with B selected (index 1) become
-                ' A,C,B, and index 2 is selected.
+                ' DataSource must be a DataTable. The move copies the rows in the order shown (the
+                ' table's view, after any sort) into a new table with the two rows swapped, and binds
+                ' the grid to it. Rows A,B,C with B selected (index 1) become A,C,B, and index 2 is
+                ' selected.
                 dtTable = CType(Me.DataSource, DataTable)
                 intIndex = Me.SelectedRows(0).Index
                 dsHolder = New DataSet
                 tblHolder = CType(dtTable.Clone, DataTable)
                 dsHolder.Tables.Add(tblHolder)
                 intRowCount = 0
-                drBelow = dtTable.Rows(intIndex + 1)
-                drCurrent = dtTable.Rows(intIndex)
-                For Each dr As DataRow In dtTable.Rows
+                drBelow = dtTable.DefaultView(intIndex + 1).Row
+                drCurrent = dtTable.DefaultView(intIndex).Row
+                For Each drv As DataRowView In dtTable.DefaultView
                     If intRowCount = intIndex Then
                         CopyDataRow(drBelow, tblHolder)
                     ElseIf intRowCount = intIndex + 1 Then
                         CopyDataRow(drCurrent, tblHolder)
                     Else
-                        CopyDataRow(dr, tblHolder)
+                        CopyDataRow(drv.Row, tblHolder)
                     End If
                     intRowCount = intRowCount + 1
-                Next dr
+                Next drv
                 ' Rebinding loses the selection, so it is cleared and the moved row is selected at
                 ' its new index.
                 Me.DataSource = tblHolder
@@ -136,18 +137,18 @@ Public Class CTL_ReadOnlyGrid
                 tblHolder = CType(dtTable.Clone, DataTable)
                 dsHolder.Tables.Add(tblHolder)
                 intRowCount = 0
-                drAbove = dtTable.Rows(intIndex - 1)
-                drCurrent = dtTable.Rows(intIndex)
-                For Each dr As DataRow In dtTable.Rows
+                drAbove = dtTable.DefaultView(intIndex - 1).Row
+                drCurrent = dtTable.DefaultView(intIndex).Row
+                For Each drv As DataRowView In dtTable.DefaultView
                     If intRowCount = intIndex Then
                         CopyDataRow(drAbove, tblHolder)
                     ElseIf intRowCount = intIndex - 1 Then
                         CopyDataRow(drCurrent, tblHolder)
                     Else
-                        CopyDataRow(dr, tblHolder)
+                        CopyDataRow(drv.Row, tblHolder)
                     End If
                     intRowCount = intRowCount + 1
-                Next dr
+                Next drv
                 Me.DataSource = tblHolder
                 Me.ClearSelection()
                 Me.SetSelectedRowCore(intIndex - 1, True)

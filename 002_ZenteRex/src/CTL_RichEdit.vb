@@ -58,9 +58,9 @@ Public Class CTL_RichEdit
         End Get
         Set(ByVal Value As Boolean)
             m_bolDirty = Value
-            ' Assumes the direct parent is a BSC_Edit. Any other parent type makes the cast throw.
+            ' The edit form is found through any panels or group boxes between.
             If Value AndAlso Not IsNothing(Me.Parent) Then
-                Dim frmParent As BSC_Edit = CType(Me.Parent, BSC_Edit)
+                Dim frmParent As BSC_Edit = g.Form.GetBaseEditForm(Me)
                 frmParent.MONDirty = True
             End If
 
@@ -132,8 +132,10 @@ Public Class CTL_RichEdit
         If MONRequired Then
             If Me.Text.Trim = "" Then
                 p_ErrorCollector.MonAddRequiredValidationError(Me)
+                Return False
             End If
 
         End If
+        Return True
     End Function
 End Class

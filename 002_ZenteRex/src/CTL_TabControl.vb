@@ -248,6 +248,11 @@ Public Class CTL_TabControl
             End If
 
         Catch ex As Exception
+            ' The viewer that would close the progress window never finished, so it closes here.
+            If Not IsNothing(m_frm) Then
+                m_frm.Close()
+                m_frm = Nothing
+            End If
             MsgBox(ex.Message, MsgBoxStyle.ApplicationModal, "Error Showing Report")
         End Try
     End Function

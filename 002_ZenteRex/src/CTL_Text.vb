@@ -126,8 +126,10 @@ Public Class CTL_Text
             ' missing.
             If Me.Text.Trim = "" Then
                 p_ErrorCollector.MonAddRequiredValidationError(Me)
+                Return False
             End If
         End If
+        Return True
     End Function
 #End Region
 

@@ -7,7 +7,7 @@ Public Class UTL_Drawing
     End Enum
 
     Public Function ResizeImage(ByVal p_size As enuSize, ByRef p_ico As Icon) As Image
-        Dim img As Image = p_ico.ToBitmap
+        Using img As Image = p_ico.ToBitmap
 
         Select Case p_size
             Case enuSize.SZ_16
@@ -19,6 +19,7 @@ Public Class UTL_Drawing
             Case Else
                 Return Nothing
         End Select
+        End Using
 
     End Function
 

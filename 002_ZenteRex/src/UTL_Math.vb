@@ -2,7 +2,8 @@ Public Class UTL_Math
 
     Public Function Money(ByVal value As Double) As String
 
-        Dim strVal As String = CType(System.Math.Round(value, 2), String)
+        ' The invariant culture writes the period that the checks below look for, in any locale.
+        Dim strVal As String = System.Math.Round(value, 2).ToString(Globalization.CultureInfo.InvariantCulture)
 
         If strVal.Contains(".") = False Then
             strVal = strVal & ".00"

@@ -3,6 +3,9 @@ Imports Infragistics.Win
 Public Class UTL_UltraTabCreationFilter
     Implements Infragistics.Win.IUIElementCreationFilter
 
+    ' The close button's image is made once and shared by the buttons made at each layout.
+    Private ReadOnly m_imgClose As Image = My.Resources.Delete.ToBitmap.GetThumbnailImage(14, 14, Nothing, Nothing)
+
     Public Sub AfterCreateChildElements(ByVal parent As Infragistics.Win.UIElement) Implements Infragistics.Win.IUIElementCreationFilter.AfterCreateChildElements
 
         Try
@@ -28,7 +31,7 @@ Public Class UTL_UltraTabCreationFilter
 
                 '// Create New UIElement
                 Dim btn As New UTL_UIElement(TabHeaderAreaUIElement)
-                btn.Image = My.Resources.Delete.ToBitmap.GetThumbnailImage(14, 14, Nothing, Nothing)
+                btn.Image = m_imgClose
 
                 '// Save Tab Group
                 Dim TabManager As Infragistics.Win.UltraWinTabs.TabManager = DirectCast(TabHeaderAreaUIElement, Infragistics.Win.UltraWinTabs.TabGroupUIElement).TabManager
