@@ -234,6 +234,10 @@ Public Class CreditCardTests
             ClickExplorer(f, "Credit Card")
             Assert.Equal(2, f.tbcMain.Tabs.Count)
             LineWith(ReportLines(f, "Credit Card Report"), "Amex", "$300.00")
+            ' A report that fails to load says why and closes its progress window.
+            Assert.Null(f.tbcMain.MONAddReport("Broken", GetType(RPT_CreditCard), New DataSet))
+            Assert.StartsWith("Error Showing Report: ", Ui.Seen.Last)
+            Assert.Empty(Ui.OpenForms.Where(Function(w) w.TopMost AndAlso w.Visible))
         End Sub)
     End Sub
 
@@ -409,9 +413,22 @@ Public Class CreditCardTests
             Assert.Equal({"High", "Low"}, Column(grd, "Nickname"))
             Ui.Click(frm, "cmdReset")
             Assert.Equal({"High", "Mid", "Low"}, Column(grd, "Nickname"))
+            ' After a sort by a column, the moves follow the order shown.
+            grd.Sort(grd.Columns("Nickname"), System.ComponentModel.ListSortDirection.Ascending)
+            Assert.Equal({"High", "Low", "Mid"}, Column(grd, "Nickname"))
+            Pick(grd, 2)
+            Ui.Click(frm, "cmdMoveUp")
+            Assert.Equal({"High", "Mid", "Low"}, Column(grd, "Nickname"))
+            grd.Sort(grd.Columns("Nickname"), System.ComponentModel.ListSortDirection.Descending)
+            Pick(grd, 0)
+            Ui.Click(frm, "cmdMoveDown")
+            Assert.Equal({"Low", "Mid", "High"}, Column(grd, "Nickname"))
             Assert.Empty(Ui.Seen)
 
             Ui.Find(frm, "txtExtraPayment").Text = " "
+            Ui.Click(frm, "cmdOK")
+            Assert.EndsWith("You must enter an extra payment amount, even if it is 0", Ui.Seen.Last)
+            Ui.Find(frm, "txtExtraPayment").Text = "."
             Ui.Click(frm, "cmdOK")
             Assert.EndsWith("You must enter an extra payment amount, even if it is 0", Ui.Seen.Last)
             Ui.Find(frm, "txtExtraPayment").Text = "0"
@@ -421,7 +438,7 @@ Public Class CreditCardTests
             Next
             Ui.Click(frm, "cmdOK")
             Assert.EndsWith("You must have at least one credit card in the list to create a payoff report", Ui.Seen.Last)
-            Assert.Equal(2, Ui.Seen.Count)
+            Assert.Equal(3, Ui.Seen.Count)
             Assert.True(frm.Visible)
         End Sub)
     End Sub

@@ -358,6 +358,90 @@ Public Class LibraryTests
         End Sub)
     End Sub
 
+    ''' <summary>An edit form of Things whose bound controls sit in a group box, a bound control last.</summary>
+    Private Class EDT_Thing
+        Inherits BSC_Edit
+        Public ReadOnly Caption As New CTL_Label With {.MONDatabaseField = "Name"}
+        Public ReadOnly Kind As New CTL_Option With {.MONDatabaseField = "Kind"}
+        Public ReadOnly Group As New CTL_Lookup With {.MONDatabaseField = "GroupID", .MONLookupTable = "Groups", .MONDisplayField = "Name"}
+        Public ReadOnly Seen As New CTL_DateTimePicker With {.MONDatabaseField = "Seen"}
+        Public ReadOnly Amount As New CTL_CurrencyEdit With {.MONDatabaseField = "Pay"}
+        Public ReadOnly Count As New CTL_Numeric With {.MONDatabaseField = "Age", .MONDecimalPlaces = 0, .MONWholeDigitPlaces = 3}
+        Public ReadOnly Bound() As IDataControl = {Caption, Kind, Group, Seen, Amount, Count}
+
+        Public Sub New()
+            MONTable = "Things"
+            Dim box As New GroupBox
+            box.Controls.AddRange(Bound.Cast(Of Control).ToArray)
+            Controls.Add(New CTL_PrimaryKey)
+            Controls.Add(box)
+        End Sub
+
+        ''' <summary>The texts shown: label, option, lookup, amount, count.</summary>
+        Public Function Texts() As String()
+            Return New String() {Caption.Text, Kind.Text, Ui.Find(Group, "txtMain").Text, Amount.Text, Count.Text}
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' Bound controls in a group box: marking one dirty reaches the form; insert, view, update and
+    ''' validate take each control once; each control's check tells its result; NULL fields load empty.
+    ''' </summary>
+    <Fact>
+    Public Sub EditFormTakesGroupedControlsOnceAndLoadsNullFields()
+        Ui.Run(Sub()
+            Ui.NewDatabase()
+            g.Data.CreateDatabase("ZXMPL")
+            g.Data.DoCommand("CREATE TABLE Groups ([ID] Int32 IDENTITY(1,1), [Name] Varchar(20))")
+            g.Data.DoCommand("INSERT INTO Groups ([Name]) VALUES ('Work')")
+            g.Data.DoCommand("CREATE TABLE Things ([ID] Int32 IDENTITY(1,1), [Name] Varchar(20), [Kind] Varchar(20), [GroupID] Int32, [Seen] Date, [Pay] Currency, [Age] Int32)")
+            Dim frm As New EDT_Thing
+            frm.Show()
+            For Each c As IDataControl In frm.Bound
+                c.MONDirty = True
+            Next
+            Assert.True(frm.MONDirty)
+            frm.Caption.Text = "Ann"
+            frm.Kind.Text = "Customer"
+            frm.Group.MONPrimaryKey = 1
+            frm.Seen.Value = #1/2/2030#
+            frm.Amount.Text = "12.5"
+            frm.Count.Text = "42"
+            Assert.True(frm.MONSave())
+            frm.Close()
+            Dim row As String = "SELECT Name || '|' || Kind || '|' || GroupID || '|' || Seen || '|' || Pay || '|' || Age FROM Things"
+            Assert.Equal("Ann|Customer|1|" & #1/2/2030#.ToShortDateString & "|12.5|42", Values(row))
+
+            Dim view As New EDT_Thing With {.MONMode = BSC_Edit.enuMode.MD_VIEW, .MONPrimaryKey = 1}
+            view.Show()
+            Assert.Equal(New String() {"Ann", "Customer", "Work", "12.5", "42"}, view.Texts)
+            Assert.Equal(#1/2/2030#, view.Seen.Value.Date)
+            Assert.True(view.Bound.All(Function(c) c.MONValidate(New CLS_ErrorCollector)))
+
+            Dim edit As New EDT_Thing With {.MONMode = BSC_Edit.enuMode.MD_EDIT, .MONPrimaryKey = 1}
+            edit.Show()
+            edit.Count.Text = "43"
+            Assert.True(edit.MONSave())
+            Assert.EndsWith("|43", Values(row))
+
+            ' Required and empty, each control fails its check once; the picker always holds a date.
+            Dim blank As New EDT_Thing
+            blank.Show()
+            For Each c As IDataControl In blank.Bound
+                c.MONRequired = True
+            Next
+            Assert.Equal(New Boolean() {False, False, False, True, False, False}, blank.Bound.Select(Function(c) c.MONValidate(New CLS_ErrorCollector)))
+            Assert.False(blank.MonValidate())
+            Assert.Equal(5, blank.MONErrors.MONErrorCount)
+
+            g.Data.DoCommand("INSERT INTO Things ([Name]) VALUES (NULL)")
+            Dim empty As New EDT_Thing With {.MONMode = BSC_Edit.enuMode.MD_EDIT, .MONPrimaryKey = 2}
+            empty.Show()
+            Assert.Equal(New String() {"", "", "", "", ""}, empty.Texts)
+            Assert.Empty(Ui.Seen)
+        End Sub)
+    End Sub
+
     <Fact>
     Public Sub ManagerCustomButtonHiddenColumnsGridSettingsAndReport()
         Ui.Run(Sub()
@@ -366,6 +450,11 @@ Public Class LibraryTests
             Dim dm As CTL_DataManager = Manager(main)
             Dim cols As DataGridViewColumnCollection = dm.dtgMain.Columns
             Assert.Equal(New Object() {"Next Call", 150}, New Object() {cols("NextCall").HeaderText, cols("Name").Width})
+            ' With no row selected, Edit says so and the custom button raises nothing.
+            Ui.Answer(Dismiss)
+            Ui.Click(dm, "cmdEdit")
+            dm.cmdCustom1.PerformClick()
+            Assert.Equal(New String() {"Invalid Row: You must select a valid row first"}, Ui.Seen.Skip(1))
             AddContact("Ann")
             AddContact("Bob")
             Ui.Click(dm, "cmdRefresh")
@@ -376,10 +465,14 @@ Public Class LibraryTests
             Ui.Answer(Dismiss, Dismiss)
             dm.cmdCustom1.PerformClick()
             dm.dtgMain.ContextMenuStrip.Items("mniCustom1").PerformClick()
-            Assert.Equal(New String() {"Show ID: Selected contact ID: 2", "Show ID: Selected contact ID: 2"}, Ui.Seen.Skip(1))
+            Assert.Equal(New String() {"Show ID: Selected contact ID: 2", "Show ID: Selected contact ID: 2"}, Ui.Seen.Skip(2))
             dm.cmdReport.PerformClick()
             Assert.Equal("Contacts Report", Tabs(main).SelectedTab.Text)
             Assert.Matches("Ann.*\|Bob", ReportLines(Tabs(main).SelectedTab.TabPage.Controls(0)))
+            ' A filter in the grid settings keeps only the rows it names.
+            Dim viw As New CLS_GridViewSettings With {.MONFilter = "Name = 'Bob'"}
+            viw.MONApplySettings(dm.dtgMain)
+            Assert.Equal(New String() {"Bob"}, dm.dtgMain.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Name").Value)))
         End Sub)
     End Sub
 
@@ -474,6 +567,14 @@ Public Class LibraryTests
         Dim m As New UTL_Math
         Assert.Equal(New String() {"10.00", "1234.50", "3.14", "0.30", "-2.01"},
                      New String() {m.Money(10), m.Money(1234.5), m.Money(3.14159), m.Money(0.1 + 0.2), m.Money(-2.009)})
+        ' A culture that writes a comma for the decimal point gives the same text.
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Assert.Equal("1234.50", m.Money(1234.5))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
     End Sub
 
     ''' <summary>A serial from its groups (key, six digits, version, tail), each at the places the check reads.</summary>
