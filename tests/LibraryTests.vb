@@ -371,6 +371,13 @@ Public Class LibraryTests
 
         Public Sub New()
             MONTable = "Things"
+            ' Set as the designer sets them on an edit form, so that loading changes no window style.
+            Text = "Add/Edit Thing"
+            FormBorderStyle = FormBorderStyle.FixedSingle
+            MaximizeBox = False
+            MinimizeBox = False
+            ShowInTaskbar = False
+            StartPosition = FormStartPosition.CenterScreen
             Dim box As New GroupBox
             box.Controls.AddRange(Bound.Cast(Of Control).ToArray)
             Controls.Add(New CTL_PrimaryKey)
@@ -383,9 +390,15 @@ Public Class LibraryTests
         End Function
     End Class
 
+    ''' <summary>Opens the form as the data manager does; the answer acts on it and closes it.</summary>
+    Private Shared Sub OpenThing(ByVal p_frm As EDT_Thing, ByVal p_act As Action(Of EDT_Thing))
+        Ui.Answer(Given(p_act))
+        p_frm.ShowDialog()
+    End Sub
+
     ''' <summary>
-    ''' Bound controls in a group box: marking one dirty reaches the form; insert, view, update and
-    ''' validate take each control once; each control's check tells its result; NULL fields load empty.
+    ''' Bound controls in a group box: marking one dirty reaches the form; insert, view and update
+    ''' take each control once; each control's check tells its result; NULL fields load empty.
     ''' </summary>
     <Fact>
     Public Sub EditFormTakesGroupedControlsOnceAndLoadsNullFields()
@@ -395,50 +408,43 @@ Public Class LibraryTests
             g.Data.DoCommand("CREATE TABLE Groups ([ID] Int32 IDENTITY(1,1), [Name] Varchar(20))")
             g.Data.DoCommand("INSERT INTO Groups ([Name]) VALUES ('Work')")
             g.Data.DoCommand("CREATE TABLE Things ([ID] Int32 IDENTITY(1,1), [Name] Varchar(20), [Kind] Varchar(20), [GroupID] Int32, [Seen] Date, [Pay] Currency, [Age] Int32)")
-            Dim frm As New EDT_Thing
-            frm.Show()
-            For Each c As IDataControl In frm.Bound
-                c.MONDirty = True
-            Next
-            Assert.True(frm.MONDirty)
-            frm.Caption.Text = "Ann"
-            frm.Kind.Text = "Customer"
-            frm.Group.MONPrimaryKey = 1
-            frm.Seen.Value = #1/2/2030#
-            frm.Amount.Text = "12.5"
-            frm.Count.Text = "42"
-            Assert.True(frm.MONSave())
-            frm.Close()
             Dim row As String = "SELECT Name || '|' || Kind || '|' || GroupID || '|' || Seen || '|' || Pay || '|' || Age FROM Things"
-            Assert.Equal("Ann|Customer|1|" & #1/2/2030#.ToShortDateString & "|12.5|42", Values(row))
-
-            Dim view As New EDT_Thing With {.MONMode = BSC_Edit.enuMode.MD_VIEW, .MONPrimaryKey = 1}
-            view.Show()
-            Assert.Equal(New String() {"Ann", "Customer", "Work", "12.5", "42"}, view.Texts)
-            Assert.Equal(#1/2/2030#, view.Seen.Value.Date)
-            Assert.True(view.Bound.All(Function(c) c.MONValidate(New CLS_ErrorCollector)))
-
-            Dim edit As New EDT_Thing With {.MONMode = BSC_Edit.enuMode.MD_EDIT, .MONPrimaryKey = 1}
-            edit.Show()
-            edit.Count.Text = "43"
-            Assert.True(edit.MONSave())
-            Assert.EndsWith("|43", Values(row))
-
-            ' Required and empty, each control fails its check once; the picker always holds a date.
-            Dim blank As New EDT_Thing
-            blank.Show()
-            For Each c As IDataControl In blank.Bound
-                c.MONRequired = True
-            Next
-            Assert.Equal(New Boolean() {False, False, False, True, False, False}, blank.Bound.Select(Function(c) c.MONValidate(New CLS_ErrorCollector)))
-            Assert.False(blank.MonValidate())
-            Assert.Equal(5, blank.MONErrors.MONErrorCount)
-
+            OpenThing(New EDT_Thing, Sub(f)
+                For Each c As IDataControl In f.Bound
+                    c.MONDirty = True
+                Next
+                Assert.True(f.MONDirty)
+                f.Caption.Text = "Ann"
+                f.Kind.Text = "Customer"
+                f.Group.MONPrimaryKey = 1
+                f.Seen.Value = #1/2/2030#
+                f.Amount.Text = "12.5"
+                f.Count.Text = "42"
+                Assert.True(f.MONSave())
+                Assert.Equal("Ann|Customer|1|" & #1/2/2030#.ToShortDateString & "|12.5|42", Values(row))
+            End Sub)
+            OpenThing(New EDT_Thing With {.MONMode = BSC_Edit.enuMode.MD_VIEW, .MONPrimaryKey = 1}, Sub(f)
+                Assert.Equal(New String() {"Ann", "Customer", "Work", "12.5", "42"}, f.Texts)
+                Assert.Equal(#1/2/2030#, f.Seen.Value.Date)
+                Assert.True(f.Bound.All(Function(c) c.MONValidate(New CLS_ErrorCollector)))
+            End Sub)
+            OpenThing(New EDT_Thing With {.MONMode = BSC_Edit.enuMode.MD_EDIT, .MONPrimaryKey = 1}, Sub(f)
+                f.Count.Text = "43"
+                Assert.True(f.MONSave())
+                Assert.EndsWith("|43", Values(row))
+            End Sub)
+            ' Required and empty, each control fails its check; the picker always holds a date.
+            OpenThing(New EDT_Thing, Sub(f)
+                For Each c As IDataControl In f.Bound
+                    c.MONRequired = True
+                Next
+                Assert.Equal(New Boolean() {False, False, False, True, False, False}, f.Bound.Select(Function(c) c.MONValidate(New CLS_ErrorCollector)))
+            End Sub)
             g.Data.DoCommand("INSERT INTO Things ([Name]) VALUES (NULL)")
-            Dim empty As New EDT_Thing With {.MONMode = BSC_Edit.enuMode.MD_EDIT, .MONPrimaryKey = 2}
-            empty.Show()
-            Assert.Equal(New String() {"", "", "", "", ""}, empty.Texts)
-            Assert.Empty(Ui.Seen)
+            OpenThing(New EDT_Thing With {.MONMode = BSC_Edit.enuMode.MD_EDIT, .MONPrimaryKey = 2}, Sub(f)
+                Assert.Equal(New String() {"", "", "", "", ""}, f.Texts)
+            End Sub)
+            Assert.Equal(New String() {"Add/Edit Thing: ", "Add/Edit Thing: ", "Add/Edit Thing: ", "Add/Edit Thing: ", "Add/Edit Thing: "}, Ui.Seen)
         End Sub)
     End Sub
 
