@@ -398,10 +398,10 @@ Public Class LibraryTests
 
     ''' <summary>
     ''' Bound controls in a group box: marking one dirty reaches the form; insert, view and update
-    ''' take each control once; each control's check tells its result; NULL fields load empty.
+    ''' save and load them; each control's check tells its result; NULL fields load empty.
     ''' </summary>
     <Fact>
-    Public Sub EditFormTakesGroupedControlsOnceAndLoadsNullFields()
+    Public Sub EditFormSavesGroupedControlsAndLoadsNullFields()
         Ui.Run(Sub()
             Ui.NewDatabase()
             g.Data.CreateDatabase("ZXMPL")
@@ -456,10 +456,10 @@ Public Class LibraryTests
             Dim dm As CTL_DataManager = Manager(main)
             Dim cols As DataGridViewColumnCollection = dm.dtgMain.Columns
             Assert.Equal(New Object() {"Next Call", 150}, New Object() {cols("NextCall").HeaderText, cols("Name").Width})
-            ' With no row selected, Edit says so and the custom button raises nothing.
+            ' With no row selected, Edit says so and the custom menu item raises nothing.
             Ui.Answer(Dismiss)
             Ui.Click(dm, "cmdEdit")
-            dm.cmdCustom1.PerformClick()
+            dm.dtgMain.ContextMenuStrip.Items("mniCustom1").PerformClick()
             Assert.Equal(New String() {"Invalid Row: You must select a valid row first"}, Ui.Seen.Skip(1))
             AddContact("Ann")
             AddContact("Bob")
