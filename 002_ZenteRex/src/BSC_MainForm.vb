@@ -186,19 +186,13 @@ Public Class BSC_MainForm
 
         newExbItem.Text = p_strCaption
         newExbItem.Key = p_strKey
-        ' GetThumbnailImage is given a Nothing abort callback and a zero IntPtr for its callback
-        ' data.
-        Dim Empty As New System.IntPtr
-
         If Not IsNothing(p_ico) Then
             ' Every icon is scaled to 32x32 whatever its source size, and each call creates a
-            ' separate bitmap from the one full-size bitmap, which is then released.
-            Dim bmpIcon As Bitmap = p_ico.ToBitmap
-            newExbItem.Settings.AppearancesLarge.HeaderAppearance.Image = bmpIcon.GetThumbnailImage(32, 32, Nothing, Empty)
+            ' separate bitmap.
+            newExbItem.Settings.AppearancesLarge.HeaderAppearance.Image = g.Drawing.ResizeImage(UTL_Drawing.enuSize.SZ_32, p_ico)
 
-            newExbItem.Settings.AppearancesLarge.Appearance.Image = bmpIcon.GetThumbnailImage(32, 32, Nothing, Empty)
-            newExbItem.Settings.AppearancesSmall.Appearance.Image = bmpIcon.GetThumbnailImage(32, 32, Nothing, Empty)
-            bmpIcon.Dispose()
+            newExbItem.Settings.AppearancesLarge.Appearance.Image = g.Drawing.ResizeImage(UTL_Drawing.enuSize.SZ_32, p_ico)
+            newExbItem.Settings.AppearancesSmall.Appearance.Image = g.Drawing.ResizeImage(UTL_Drawing.enuSize.SZ_32, p_ico)
         End If
         newExbItem.Settings.Style = CType(4, Infragistics.Win.UltraWinExplorerBar.GroupStyle)
         exbMain.Groups.Add(newExbItem)
@@ -231,12 +225,9 @@ Public Class BSC_MainForm
         Dim newExbItem As New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem
         newExbItem.Text = p_strCaption
         newExbItem.Key = p_strKey
-        Dim Image As New System.IntPtr
         If Not IsNothing(p_ico) Then
-            Dim bmpIcon As Bitmap = p_ico.ToBitmap
-            newExbItem.Settings.AppearancesLarge.Appearance.Image = bmpIcon.GetThumbnailImage(32, 32, Nothing, Image)
-            newExbItem.Settings.AppearancesSmall.Appearance.Image = bmpIcon.GetThumbnailImage(32, 32, Nothing, Image)
-            bmpIcon.Dispose()
+            newExbItem.Settings.AppearancesLarge.Appearance.Image = g.Drawing.ResizeImage(UTL_Drawing.enuSize.SZ_32, p_ico)
+            newExbItem.Settings.AppearancesSmall.Appearance.Image = g.Drawing.ResizeImage(UTL_Drawing.enuSize.SZ_32, p_ico)
         End If
         exgParent.Items.Add(newExbItem)
 
