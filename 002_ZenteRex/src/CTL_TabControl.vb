@@ -6,7 +6,7 @@ Public Class CTL_TabControl
     Inherits Infragistics.Win.UltraWinTabControl.UltraTabControl
 
 	''' <summary>
-	''' Its MyClick event closes the selected tab.
+	''' Its CloseClick event closes the selected tab.
 	''' </summary>
 	Private WithEvents m_TabFilter As New UTL_UltraTabCreationFilter
 
@@ -280,7 +280,7 @@ Public Class CTL_TabControl
 
 #End Region
 
-    Private Sub m_TabFilter_MyClick(ByVal sender As Object, ByVal e As Infragistics.Win.UIElementEventArgs) Handles m_TabFilter.MyClick
+    Private Sub m_TabFilter_CloseClick(ByVal sender As Object, ByVal e As Infragistics.Win.UIElementEventArgs) Handles m_TabFilter.CloseClick
         'this will remove the tab
         Me.Tabs.Remove(Me.SelectedTab)
     End Sub

@@ -3,14 +3,14 @@ Imports Infragistics.Win
 Public Class UTL_UIElement
     Inherits Infragistics.Win.ImageAndTextButtonUIElement
 
-    Public Event MyClick(ByVal sender As Object, ByVal e As UIElementEventArgs)
+    Public Event Clicked(ByVal sender As Object, ByVal e As UIElementEventArgs)
 
     Public Sub New(ByVal parent As UIElement)
         MyBase.New(parent)
     End Sub
 
     Protected Overrides Function ButtonClick() As Boolean
-        RaiseEvent MyClick(Me, New UIElementEventArgs(Me))
+        RaiseEvent Clicked(Me, New UIElementEventArgs(Me))
     End Function
 
     Private _tag As Object

@@ -38,7 +38,7 @@ Public Class UTL_UltraTabCreationFilter
                 btn.Tag = TabManager
 
                 '// Add Event Handler
-                AddHandler btn.MyClick, AddressOf Me.RaiseMyClick
+                AddHandler btn.Clicked, AddressOf Me.RaiseCloseClick
 
                 '// Add Sizing Info
                 Dim scrollButtonAreaSize As Size = TabManager.ScrollButtonAreaSize
@@ -67,9 +67,9 @@ Public Class UTL_UltraTabCreationFilter
 
     End Sub
 
-    Public Event MyClick(ByVal sender As Object, ByVal e As Infragistics.Win.UIElementEventArgs)
-    Public Sub RaiseMyClick(ByVal sender As Object, ByVal e As Infragistics.Win.UIElementEventArgs)
-        RaiseEvent MyClick(sender, e)
+    Public Event CloseClick(ByVal sender As Object, ByVal e As Infragistics.Win.UIElementEventArgs)
+    Public Sub RaiseCloseClick(ByVal sender As Object, ByVal e As Infragistics.Win.UIElementEventArgs)
+        RaiseEvent CloseClick(sender, e)
     End Sub
 
     Public Function BeforeCreateChildElements(ByVal parent As Infragistics.Win.UIElement) As Boolean Implements Infragistics.Win.IUIElementCreationFilter.BeforeCreateChildElements
