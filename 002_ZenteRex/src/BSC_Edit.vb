@@ -52,7 +52,7 @@ Public Class BSC_Edit
     'Main validation routine goes through ... all controls
     'to see if any of the controls want to complain about the data entered ...
     Public Function MonValidate() As Boolean
-        ValidateControl(CType(Me, System.Windows.Forms.Control))
+        ValidateControl(Me)
 
         ' MONErrors is not cleared here, so any entries already in it make this return False.
         If MONErrors.MONErrorCount > 0 Then
@@ -161,12 +161,12 @@ Public Class BSC_Edit
         End If
     End Sub
 
-    Private Sub IterateControlsUpdate(ByRef ctl As System.Windows.Forms.Control, ByRef p_ctlInsert As CLS_SQLUpdate)
+    Private Sub IterateControlsUpdate(ByRef ctl As System.Windows.Forms.Control, ByRef p_ctlUpdate As CLS_SQLUpdate)
 
         If Not TypeOf (ctl) Is CTL_Lookup And Not TypeOf (ctl) Is CTL_Date Then
             If ctl.Controls.Count > 0 Then
                 For Each ctlChild As System.Windows.Forms.Control In ctl.Controls
-                    IterateControlsUpdate(ctlChild, p_ctlInsert)
+                    IterateControlsUpdate(ctlChild, p_ctlUpdate)
                 Next
             End If
         End If
@@ -174,7 +174,7 @@ Public Class BSC_Edit
         If TypeOf (ctl) Is IDataControl Then
             Dim datCtl As IDataControl = CType(ctl, IDataControl)
             If datCtl.MONDatabaseField.Length > 0 Then
-                datCtl.MONSQLUpdate(p_ctlInsert)
+                datCtl.MONSQLUpdate(p_ctlUpdate)
             End If
         End If
     End Sub

@@ -36,12 +36,12 @@ Public Class CLS_GridViewSettings
     End Sub
 
     Public Sub MONResizeColumn(ByVal p_strColumn As String, ByVal p_intWidth As Integer)
-        Dim l_rename As New stuResize
+        Dim l_resize As New stuResize
 
-        l_rename.ColumnName = p_strColumn
-        l_rename.Size = p_intWidth
+        l_resize.ColumnName = p_strColumn
+        l_resize.Size = p_intWidth
 
-        m_colResize.Add(l_rename)
+        m_colResize.Add(l_resize)
     End Sub
 
     Public Sub MONHideColumn(ByVal p_strColumn As String)

@@ -71,10 +71,10 @@ Public Class CTL_DataManager
 
             ' Hidden columns are applied again on every load, after the new DataSource is set.
             ' Names that are not in the result are skipped.
-            For Each p_strColName As String In m_colToHide
-                Dim col_Toh As DataGridViewColumn = dtgMain.Columns(p_strColName)
-                If Not IsNothing(col_Toh) Then
-                    col_Toh.Visible = False
+            For Each strColName As String In m_colToHide
+                Dim colToHide As DataGridViewColumn = dtgMain.Columns(strColName)
+                If Not IsNothing(colToHide) Then
+                    colToHide.Visible = False
                 End If
             Next
 

@@ -144,7 +144,7 @@ Public Class CTL_Date
     End Sub
 
 
-    Private Sub CTL_Text_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.TextChanged
+    Private Sub CTL_Date_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.TextChanged
         MONDirty = True
     End Sub
 
