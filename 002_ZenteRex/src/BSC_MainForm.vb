@@ -219,9 +219,8 @@ Public Class BSC_MainForm
             ' Use last one added
             p_strParent = m_strLastGroup
         End If
-        Dim exgParent As New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarGroup
         ' The group is looked up by key, so the parent must already have been added.
-        exgParent = exbMain.Groups(p_strParent)
+        Dim exgParent As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarGroup = exbMain.Groups(p_strParent)
         Dim newExbItem As New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem
         newExbItem.Text = p_strCaption
         newExbItem.Key = p_strKey

@@ -104,7 +104,7 @@ Public Class UTL_App
         frm.Controls.Add(objViewer)
 
         objRPT.Run(False)
-        CType(objViewer, Control).Refresh()
+        objViewer.Refresh()
 
         frm.Close()
 

@@ -158,7 +158,6 @@ Public Class UTL_Data
 
         Dim strConnection As String = GetConnectionString()
         Dim varConnection As New VistaDBConnection(strConnection)
-        varConnection.ConnectionString = strConnection
         Dim vistaCommand As New VistaDBCommand(p_strSQL, varConnection)
 
         Dim vistaAdapter As New VistaDBDataAdapter(vistaCommand)
