@@ -1,7 +1,7 @@
 Imports ZenteRex
 
 ''' <summary>
-''' The library's jobs (Z1 to Z11), through the programs' main windows and the example, and the
+''' The library's jobs, through the programs' main windows and the example, and the
 ''' rules they rest on.
 ''' </summary>
 Public Class LibraryTests
