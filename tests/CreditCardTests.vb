@@ -131,7 +131,7 @@ Public Class CreditCardTests
         Return g.Data.GetData(p_sql).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)).ToArray
     End Function
 
-    ''' <summary>C1: the first start makes the database, asks through the trial dialog, builds the shell.</summary>
+    ''' <summary>The first start makes the database, asks through the trial dialog, builds the shell.</summary>
     <Fact>
     Public Sub StartCreatesDatabaseAndAsksTrial()
         Ui.Run(Sub()
@@ -159,7 +159,7 @@ Public Class CreditCardTests
         End Sub)
     End Sub
 
-    ''' <summary>C2: File > New > Credit Card and the explorer item each save a card.</summary>
+    ''' <summary>File > New > Credit Card and the explorer item each save a card.</summary>
     <Fact>
     Public Sub AddCardFromMenuAndExplorer()
         Ui.Run(Sub()
@@ -173,7 +173,7 @@ Public Class CreditCardTests
         End Sub)
     End Sub
 
-    ''' <summary>C3: View > Credit Cards lists the cards; add, edit, unsaved close, refresh, delete.</summary>
+    ''' <summary>View > Credit Cards lists the cards; add, edit, unsaved close, refresh, delete.</summary>
     <Fact>
     Public Sub ViewCardsAddEditRefreshDelete()
         Ui.Run(Sub()
@@ -221,7 +221,7 @@ Public Class CreditCardTests
         End Sub)
     End Sub
 
-    ''' <summary>C4: Report > Credit Card (and the explorer item) shows each card in a report tab.</summary>
+    ''' <summary>Report > Credit Card (and the explorer item) shows each card in a report tab.</summary>
     <Fact>
     Public Sub CreditCardReportListsCards()
         Ui.Run(Sub()
@@ -241,7 +241,7 @@ Public Class CreditCardTests
         End Sub)
     End Sub
 
-    ''' <summary>C5: Report > Payoff lists the cards highest rate first and opens both payoff reports.</summary>
+    ''' <summary>Report > Payoff lists the cards highest rate first and opens both payoff reports.</summary>
     <Fact>
     Public Sub PayoffReportOpensSummaryAndSchedule()
         Ui.Run(Sub()
@@ -279,7 +279,7 @@ Public Class CreditCardTests
         End Sub)
     End Sub
 
-    ''' <summary>C6: File > Exit closes the main window.</summary>
+    ''' <summary>File > Exit closes the main window.</summary>
     <Fact>
     Public Sub FileExitCloses()
         Ui.Run(Sub()

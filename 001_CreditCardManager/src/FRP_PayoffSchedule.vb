@@ -115,7 +115,7 @@ Public Class FRP_PayoffSchedule
             Next
             ' The detailed report is created by type from the reordered dataset. The summary below
             ' is built as an instance so its labels can be set first.
-            Dim INS_Report As RPT_PayoffSchedule = CType(m_tbc.MONAddReport("Payoff Schedule", GetType(RPT_PayoffSchedule), INS_Dataset), RPT_PayoffSchedule)
+            m_tbc.MONAddReport("Payoff Schedule", GetType(RPT_PayoffSchedule), INS_Dataset)
         End If
         If optSummary.Checked = True Or optBoth.Checked = True Then
             Dim ContainerDataset As DataSet = GetPayoffSummaryDataset(lstPayoff)
