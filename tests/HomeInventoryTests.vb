@@ -16,7 +16,7 @@ Public Class HomeInventoryTests
         Return f
     End Function
 
-    ''' <summary>H1: the first start fills the database with sample rows and asks through the trial dialog.</summary>
+    ''' <summary>The first start fills the database with sample rows and asks through the trial dialog.</summary>
     <Fact>
     Public Sub StartFillsDatabaseAndAsksTrial()
         Ui.Run(Sub()
@@ -31,7 +31,7 @@ Public Class HomeInventoryTests
         End Sub)
     End Sub
 
-    ''' <summary>H2: Report > Categories (and the explorer item) lists the categories.</summary>
+    ''' <summary>Report > Categories (and the explorer item) lists the categories.</summary>
     <Fact>
     Public Sub CategoriesReport()
         Ui.Run(Sub()
@@ -48,7 +48,7 @@ Public Class HomeInventoryTests
         End Sub)
     End Sub
 
-    ''' <summary>H3: Report > Items (and the explorer item) groups the items by category with totals.</summary>
+    ''' <summary>Report > Items (and the explorer item) groups the items by category with totals.</summary>
     <Fact>
     Public Sub ItemsReportGroupsWithTotals()
         Ui.Run(Sub()
@@ -69,7 +69,7 @@ Public Class HomeInventoryTests
         End Sub)
     End Sub
 
-    ''' <summary>H4: Report > Manufacturers (and the explorer item) lists the manufacturers.</summary>
+    ''' <summary>Report > Manufacturers (and the explorer item) lists the manufacturers.</summary>
     <Fact>
     Public Sub ManufacturersReport()
         Ui.Run(Sub()
@@ -83,7 +83,7 @@ Public Class HomeInventoryTests
         End Sub)
     End Sub
 
-    ''' <summary>H5: File > Exit closes the main window.</summary>
+    ''' <summary>File > Exit closes the main window.</summary>
     <Fact>
     Public Sub FileExitCloses()
         Ui.Run(Sub()
