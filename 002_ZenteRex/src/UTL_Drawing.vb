@@ -8,17 +8,7 @@ Public Class UTL_Drawing
 
     Public Function ResizeImage(ByVal p_size As enuSize, ByRef p_ico As Icon) As Image
         Using img As Image = p_ico.ToBitmap
-
-            Select Case p_size
-                Case enuSize.SZ_16
-                    Return img.GetThumbnailImage(16, 16, Nothing, Nothing)
-                Case enuSize.SZ_24
-                    Return img.GetThumbnailImage(24, 24, Nothing, Nothing)
-                Case enuSize.SZ_32
-                    Return img.GetThumbnailImage(32, 32, Nothing, Nothing)
-                Case Else
-                    Return Nothing
-            End Select
+            Return ResizeImage(p_size, img)
         End Using
 
     End Function
